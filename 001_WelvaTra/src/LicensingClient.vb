@@ -25,7 +25,7 @@ Public Class LicensingClient
     Dim bHasRegistry As Boolean = False
     Dim myLicenseKey As String
     'Server Details
-    Dim ServerAddress As String
+    Dim ServerAddress As String = ""
     Dim ServerPort As Integer
     Public ReadOnly Property ConnectedToServer() As Boolean
         Get

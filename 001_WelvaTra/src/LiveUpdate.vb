@@ -289,6 +289,10 @@ Exception:
 
         End Function
 
+        Public Function FileExists(ByVal FileName As String) As Boolean
+            Return System.IO.File.Exists(FileName)
+        End Function
+
         Public Function CreateIDFromName(ByVal strName As String) As Long
             Dim strChar As Char
             Dim intTotal As Long

@@ -64,6 +64,13 @@ Public Class frmCityListing
     End Sub
 
     ''' <summary>
+    ''' Called by the city report window as it closes, so the next one opens with the same bounds.
+    ''' </summary>
+    Public Sub StoreCityReportLocation(ByVal Top As Integer, ByVal Left As Integer, ByVal Width As Integer, ByVal Height As Integer)
+        _CityReportWindowRect = New Rectangle(Left, Top, Width, Height)
+    End Sub
+
+    ''' <summary>
     ''' The evaluation and licence check runs first, because an expired evaluation ends the program
     ''' before any data is loaded. After it come settings, the loading panel, realm data and the
     ''' list. On a first install the realm is chosen and its data loaded inside the check, and the
@@ -107,6 +114,7 @@ Public Class frmCityListing
                 End If
             ElseIf (_Registration.IsFirstInstall) Then
                 'First time installed.
+                LoadSettings()
                 Me.Show()
                 MsgBox("This product is running under a 30 day evaluation period. Please visit http://www.vendor.example to purchase this program or other licensing information.")
                 MsgBox("The first thing you should do is set what Realm you play on. You can find this on the upper right corner of the game.  Please select the appropriate realm.  You can change realms later.")

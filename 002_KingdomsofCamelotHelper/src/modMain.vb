@@ -4,7 +4,7 @@ Imports System.Text
 ''' Shared state and persistence for the helper. Every list here is a module-level global that forms
 ''' read and replace directly, and LoadData rebuilds most of them from the realm's files.
 ''' </summary>
-Module modMain
+Public Module modMain
     Public Realms As List(Of String)
     ''' <summary>
     ''' Every file path below is the application directory, then CurrentRealm, then an extension

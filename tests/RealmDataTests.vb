@@ -1,0 +1,71 @@
+Imports Kingdoms_of_Camelot_Helper
+
+' The program keeps its data in module-level lists, so no two tests may run at once.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class RealmDataTests
+
+    <Fact>
+    Public Sub SaveDataReadsBackThroughLoadData()
+        CurrentRealm = "TestRealm" & Guid.NewGuid.ToString("N")
+        Citys = New List(Of CityData)
+        Dim City As New CityData
+        City.CityName = "Keep"
+        City.OwnerName = "bob"
+        City.CityCords = New Point(120, 45)
+        City.NumScouts = 2
+        City.Might = 5000
+        City.Notes = "line one" & vbCrLf & "a|b"
+        Citys.Add(City)
+        Wilds = New List(Of WildData)
+        Dim Wild As New WildData
+        Wild.WildType = "Lake"
+        Wild.Level = 4
+        Wild.Cords = New Point(7, 9)
+        Wild.Owner = "alice"
+        Wilds.Add(Wild)
+        Players = New List(Of People)
+        Dim Person As New People
+        Person.Name = "bob"
+        Person.Alliance = "Knights"
+        Person.CurrentMight = 5000
+        Players.Add(Person)
+        Reports = New List(Of Report)
+        Dim Rep As New Report
+        Rep.ReportNumber = 4821
+        Rep.ReportType = ReportType.Attack
+        Rep.CityCords = City.CityCords
+        Rep.ReportDate = Today
+        Rep.Loot.Gold = 1500
+        Rep.ReportText = "Report No: 4821"
+        Reports.Add(Rep)
+        Dim Rule As New LootNotifyOptions
+        Rule.MinMight = 10
+        Rule.MaxMight = 20000
+        Rule.MinGoldAmount = 300
+        Rule.MinLootAmount = 400
+        LootRules = New List(Of LootNotifyOptions) From {Rule}
+        MyCities = New List(Of CityData)
+        SaveData()
+
+        Citys = Nothing : Wilds = Nothing : Players = Nothing : Reports = Nothing : LootRules = Nothing
+        LoadData(Nothing, Nothing)
+
+        Assert.Equal(1, Citys.Count)
+        Assert.Equal("Keep", Citys(0).CityName)
+        Assert.Equal("bob", Citys(0).OwnerName)
+        Assert.Equal(New Point(120, 45), Citys(0).CityCords)
+        Assert.Equal(5000, Citys(0).Might)
+        Assert.Equal(City.Notes, Citys(0).Notes)
+        Assert.Equal("Lake", Wilds(0).WildType)
+        Assert.Equal(New Point(7, 9), Wilds(0).Cords)
+        Assert.Equal("alice", Wilds(0).Owner)
+        Assert.Equal("Knights", Players(0).Alliance)
+        Assert.Equal(4821, Reports(0).ReportNumber)
+        Assert.Equal(ReportType.Attack, Reports(0).ReportType)
+        Assert.Equal(1500, Reports(0).Loot.Gold)
+        Assert.Equal("Report No: 4821", Reports(0).ReportText)
+        Assert.Equal(Rule, LootRules(0))
+    End Sub
+
+End Class
