@@ -37,8 +37,7 @@ Friend Module DebugHelpers
     End Sub
 
     Public Sub ShowError(ByVal ErrNumber As Double, ByVal ErrDesc As String, ByVal ErrSource As String)
-
-
+        MsgBox("An error has occured in " & CurrentEvent & "." & vbCrLf & "Error " & ErrNumber.ToString & ": " & ErrDesc, MsgBoxStyle.Critical, ErrSource)
     End Sub
 
     Public Sub ShowExceptions(ByRef myException As Exception)

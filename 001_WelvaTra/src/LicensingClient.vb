@@ -114,8 +114,11 @@ Public Class LicensingClient
     End Function
     Public Function ConnectToServer(ByVal ServerAddress As String, ByVal ServerPort As Integer) As Boolean
         If bAllowServerConnection = False Then Return False
+        bConnectedToServer = TestServerConnection(ServerAddress, ServerPort)
+        Return bConnectedToServer
     End Function
     Public Sub ReleaseServerConnection()
+        bConnectedToServer = False
     End Sub
     Public Sub ShowLicenseDialog()
         Dim frm As New frmLicensing
@@ -245,7 +248,7 @@ L0:
                 System.Diagnostics.Debugger.Break()
             End If
         End If
-        ShowError(Err.Number, Err.Source, Err.Description)
+        ShowError(Err.Number, Err.Description, Err.Source)
         Resume Next
     End Sub
     Public ReadOnly Property IsEvalLicense() As Boolean
@@ -301,7 +304,7 @@ L0:
                 System.Diagnostics.Debugger.Break()
             End If
         End If
-        ShowError(Err.Number, Err.Source, Err.Description)
+        ShowError(Err.Number, Err.Description, Err.Source)
         Resume Next
     End Function
     Private Function Cypher() As String
@@ -331,7 +334,7 @@ L0:
                 System.Diagnostics.Debugger.Break()
             End If
         End If
-        ShowError(Err.Number, Err.Source, Err.Description)
+        ShowError(Err.Number, Err.Description, Err.Source)
         Resume Next
     End Function
     Private Sub SaveLicensing()

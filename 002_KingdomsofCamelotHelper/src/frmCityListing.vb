@@ -98,14 +98,16 @@ Public Class frmCityListing
             If (Not (_Registration.IsFirstInstall) And _Registration.IsEvalLicense And _Registration.EvalDaysRemaining > 0) Then
                 'Still evaluating the program
                 REGISTERToolStripMenuItem.Visible = True
-            ElseIf (_Registration.IsEvalLicense And _Registration.EvalDaysRemaining <= 0) Then
+            ElseIf (Not (_Registration.IsRegistered) And _Registration.EvalDaysRemaining <= 0) Then
                 'Evaluation period is up.
                 _Registration.ShowLicenseDialog()
                 ' Checked again after the dialog because the user may have entered a licence in
                 ' it. Only a copy that is still unregistered and out of evaluation days is shut
                 ' down.
-                If (Not (_Registration.IsRegistered) AndAlso _Registration.IsEvalLicense And _Registration.EvalDaysRemaining <= 0) Then
+                If (Not (_Registration.IsRegistered) AndAlso _Registration.EvalDaysRemaining <= 0) Then
                     MsgBox("Your evaluation time period has expired. Please visit http://www.vendor.example for purchasing options.")
+                    ' Closing saves the settings, so they are read first and written back unchanged.
+                    LoadSettings()
                     Me.Close()
                     Application.Exit()
                     ' Application.Exit does not stop the method that is running, so returning here
