@@ -263,7 +263,7 @@ Public Class frmCityListing
 
                 ' Subitems must be added in column-header order, because sorting, the hover text
                 ' and every edit handler read X and Y back as SubItems(1) and SubItems(2).
-                lObj = New ListViewItem(Entry.CityName.ToString)
+                lObj = New ListViewItem(Entry.CityName)
                 lObj.SubItems.Add(Entry.CityCords.X)
                 lObj.SubItems.Add(Entry.CityCords.Y)
                 ' A Date that was never set equals Nothing (DateTime.MinValue) and is shown as

@@ -86,6 +86,34 @@ Public Class frmClipboardWatcher
         Me.Close()
     End Sub
 
+    Private Sub frmClipboardWatcher_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        SetInterface()
+    End Sub
+
+    ''' <summary>
+    ''' Map Bot: walks map X from txtMapX to txtMaxX on row txtMapY. For each tile the mouse is put on
+    ''' the X box of the game's map view (the start offsets) and the pair is typed into the game: X,
+    ''' Tab, Y and Enter. Between tiles it waits with Application.DoEvents, so Timer1 keeps reading
+    ''' the pages that are copied meanwhile. Closing the window stops the walk.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+        Dim MapY As Integer = CInt(txtMapY.Value)
+        ' Clicking Start took the keyboard; Alt+Tab hands it back to the game's window.
+        SendKeys.SendWait("%{TAB}")
+        For MapX As Integer = CInt(txtMapX.Value) To CInt(txtMaxX.Value)
+            If Not Me.Visible Then Exit Sub
+            Label2.Text = "Map Bot at " & MapX.ToString & " : " & MapY.ToString & ", stopping at " & txtMaxX.Value.ToString
+            Label2.Refresh()
+            Cursor.Position = New Point(CInt(txtXOffset.Value), CInt(txtYOffset.Value))
+            SendKeys.SendWait(MapX.ToString & "{TAB}" & MapY.ToString & "{ENTER}")
+            Dim NextTile As DateTime = Now.AddSeconds(2)
+            Do While Now < NextTile
+                Application.DoEvents()
+            Loop
+        Next
+        Label2.Text = "Map Bot finished row " & MapY.ToString & "."
+    End Sub
+
     ''' <summary>
     ''' Runs every 500 ms, as set in the designer, while the form is open. It reads the clipboard at
     ''' most once per tick and drives the status label's highlight and dot animation.
