@@ -68,4 +68,39 @@ Public Class RealmDataTests
         Assert.Equal(Rule, LootRules(0))
     End Sub
 
+    <Fact>
+    Public Sub LoadDataTwiceKeepsOneLootRuleAndFitsTheBar()
+        CurrentRealm = "TestRealm" & Guid.NewGuid.ToString("N")
+        Citys = New List(Of CityData)
+        For X As Integer = 1 To 3
+            Dim City As New CityData
+            City.CityName = "C" & X.ToString
+            City.CityCords = New Point(X, X)
+            Citys.Add(City)
+        Next
+        Wilds = New List(Of WildData) : Players = New List(Of People) : Reports = New List(Of Report)
+        Dim Rule As New LootNotifyOptions
+        Rule.MaxMight = 500
+        Rule.MinGoldAmount = 7
+        LootRules = New List(Of LootNotifyOptions) From {Rule}
+        MyCities = New List(Of CityData)
+        SaveData()
+
+        Using frm As New Form
+            Dim Bar As New ProgressBar
+            Dim Lbl As New Label
+            frm.Controls.Add(Bar)
+            frm.Controls.Add(Lbl)
+            frm.Show()
+            Bar.Maximum = 1
+            LoadData(Bar, Lbl)
+            Bar.Value = 0
+            Bar.Maximum = Citys.Count
+            LoadData(Bar, Lbl)
+        End Using
+
+        Assert.Equal(3, Citys.Count)
+        Assert.Equal(New List(Of LootNotifyOptions) From {Rule}, LootRules)
+    End Sub
+
 End Class

@@ -355,9 +355,8 @@ Public Module modMain
         Dim ProgressFactor As Single
         Dim NumUpdates As Byte = 0
 
-        ' MyCities is reset on every load, but LootRules is not. Loading twice therefore appends
-        ' the file's loot rules a second time.
         MyCities = New List(Of CityData)
+        LootRules = New List(Of LootNotifyOptions)
 
         If IO.File.Exists(FileName) Then
             Reader = New IO.StreamReader(FileName)
@@ -433,6 +432,7 @@ Public Module modMain
             ' Percent per byte. For a 50,000-byte file the factor is 0.002, so stream position
             ' 25,000 sets the bar to 50.
             ProgressFactor = 100 / FileLen(FileName)
+            If PercentProgressBar IsNot Nothing Then PercentProgressBar.Maximum = 100
             Reader = New IO.StreamReader(FileName)
             ' One CityData variable is reused for every line. As a structure it is copied on each
             ' Add, so list entries never share state. Fields a line does not set keep the previous
