@@ -36,7 +36,7 @@ Friend Module DebugHelpers
 
     End Sub
 
-    Public Sub ShowError(ByVal ErrNumber As Double, ByVal ErrDesc As String, ByVal ErrSource As String)
+    Public Sub ShowError(ByVal ErrNumber As Double, ByVal ErrSource As String, ByVal ErrDesc As String)
         MsgBox("An error has occured in " & CurrentEvent & "." & vbCrLf & "Error " & ErrNumber.ToString & ": " & ErrDesc, MsgBoxStyle.Critical, ErrSource)
     End Sub
 

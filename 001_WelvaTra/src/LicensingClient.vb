@@ -248,7 +248,7 @@ L0:
                 System.Diagnostics.Debugger.Break()
             End If
         End If
-        ShowError(Err.Number, Err.Description, Err.Source)
+        ShowError(Err.Number, Err.Source, Err.Description)
         Resume Next
     End Sub
     Public ReadOnly Property IsEvalLicense() As Boolean
@@ -304,7 +304,7 @@ L0:
                 System.Diagnostics.Debugger.Break()
             End If
         End If
-        ShowError(Err.Number, Err.Description, Err.Source)
+        ShowError(Err.Number, Err.Source, Err.Description)
         Resume Next
     End Function
     Private Function Cypher() As String
@@ -334,7 +334,7 @@ L0:
                 System.Diagnostics.Debugger.Break()
             End If
         End If
-        ShowError(Err.Number, Err.Description, Err.Source)
+        ShowError(Err.Number, Err.Source, Err.Description)
         Resume Next
     End Function
     Private Sub SaveLicensing()
