@@ -104,13 +104,16 @@ Public Class LiveUpdate
         urlDown = Nothing
         If tmpPageHTML = "" Then Exit Function
         tmpLines = Split(tmpPageHTML, vbCrLf)
-        If DownloadFile(tmpLines(3), Application.StartupPath & "\updates\" & tmpLines(1) & ".zip") = True Then
+        ' The version text names the zip, which must stay inside the updates folder.
+        Dim ZipPath As String = PathInside(Application.StartupPath & "\updates", tmpLines(1) & ".zip")
+        If DownloadFile(tmpLines(3), ZipPath) = True Then
             'unzip and start batch process.
             Application.Exit()
             MsgBox("The download is complete. Please press Ok to install the update.  Please note that this application will close and you will have to restart the application after the update is complete.")
-            Script = Application.StartupPath & "\liveupdater.exe "
-            Script = Script & Chr(34) & Application.StartupPath & "\updates\" & tmpLines(1) & ".zip" & Chr(34)
-            Shell(Script, AppWinStyle.NormalFocus)
+            Script = Application.StartupPath & "\liveupdater.exe"
+            ' The updater is started as a program with the zip's path as its one argument.
+            Process.Start(New ProcessStartInfo(Script, Chr(34) & ZipPath & Chr(34)) With {.UseShellExecute = False})
+            DownloadUpdate = True
             If tmpLines(0) Like "BelmeTec - Live Update Utility v1.1" Then
                 intType = 2
             ElseIf tmpLines(0) Like "BelmeTec - Live Update Utility v1.0" Then
@@ -120,7 +123,7 @@ Public Class LiveUpdate
             End If
 
             If intType >= 2 Then
-                RunScript(tmpLines(5))
+                DownloadUpdate = RunScript(tmpLines(5))
             End If
         Else
             MsgBox("Sorry, however we where not able to sucessfully download the update.")
@@ -171,32 +174,48 @@ Public Class LiveUpdate
 
         FileOpen(file1, Application.StartupPath & "\updatescript.tmp", OpenMode.Input, OpenAccess.Read, OpenShare.LockWrite)
 
-        While Not EOF(file1)
-            strLine = Trim(LineInput(file1).ToLower)
-            tmpIndex = strLine.IndexOf("'")
-            If tmpIndex > 0 Then strLine = strLine.Remove(tmpIndex, strLine.Length - tmpIndex)
-            Select Case strLine
-                Case "copy" 'Will overwrite files
-                    strSource = LineInput(file1).Trim
-                    strDest = LineInput(file1).Trim
-                    FileCopy(strSource, strDest)
-                Case "delete"
-                    strSource = LineInput(file1).Trim
-                    Kill(strSource)
-                Case "register"
-                Case "unregister"
-                Case "rename"
-                    strSource = LineInput(file1).Trim
-                    strDest = LineInput(file1).Trim
-                    Rename(strSource, strDest)
-                Case "updatedbase"
+        Try
+            While Not EOF(file1)
+                strLine = Trim(LineInput(file1).ToLower)
+                tmpIndex = strLine.IndexOf("'")
+                If tmpIndex > 0 Then strLine = strLine.Remove(tmpIndex, strLine.Length - tmpIndex)
+                Select Case strLine
+                    Case "copy" 'Will overwrite files
+                        strSource = LineInput(file1).Trim
+                        strDest = LineInput(file1).Trim
+                        FileCopy(PathInside(Application.StartupPath, strSource), PathInside(Application.StartupPath, strDest))
+                    Case "delete"
+                        strSource = LineInput(file1).Trim
+                        Kill(PathInside(Application.StartupPath, strSource))
+                    Case "register"
+                    Case "unregister"
+                    Case "rename"
+                        strSource = LineInput(file1).Trim
+                        strDest = LineInput(file1).Trim
+                        Rename(PathInside(Application.StartupPath, strSource), PathInside(Application.StartupPath, strDest))
+                    Case "updatedbase"
 
-            End Select
-        End While
+                End Select
+            End While
+        Finally
+            FileClose(file1)
+        End Try
 
-        FileClose(file1)
+        Return True
+    End Function
 
-        Return False
+    ''' <summary>
+    ''' Full path of FilePath, read from Folder when it is relative. A path that leads out of Folder
+    ''' is refused, so that update files can only change the program's own files.
+    ''' </summary>
+    Private Function PathInside(ByVal Folder As String, ByVal FilePath As String) As String
+        Dim Sep As Char = IO.Path.DirectorySeparatorChar
+        Dim Root As String = IO.Path.GetFullPath(Folder.Replace("\"c, Sep)).TrimEnd(Sep) & Sep
+        Dim FullPath As String = IO.Path.GetFullPath(IO.Path.Combine(Root, FilePath.Replace("\"c, Sep)))
+        If Not FullPath.StartsWith(Root, If(Sep = "\"c, StringComparison.OrdinalIgnoreCase, StringComparison.Ordinal)) OrElse FullPath.Contains(Chr(34)) Then
+            Throw New UnauthorizedAccessException("The update names a file outside " & Root & ": " & FilePath)
+        End If
+        Return FullPath
     End Function
 End Class
 

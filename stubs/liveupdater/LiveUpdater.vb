@@ -17,7 +17,9 @@ Module LiveUpdater
         Dim Target As String = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location)
         Using Archive As ZipArchive = ZipFile.OpenRead(args(0))
             For Each Entry As ZipArchiveEntry In Archive.Entries
-                Dim DestPath As String = Path.Combine(Target, Entry.FullName)
+                Dim DestPath As String = Path.GetFullPath(Path.Combine(Target, Entry.FullName))
+                ' An entry whose path leads out of the folder is skipped.
+                If Not DestPath.StartsWith(Target & Path.DirectorySeparatorChar) Then Continue For
                 If Entry.Name.Length = 0 Then
                     Directory.CreateDirectory(DestPath)
                 Else
