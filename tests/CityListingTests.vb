@@ -82,4 +82,61 @@ Public Class CityListingTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SortingComparesNumbersAndEmptyCells()
+        Dim Sorter As New ListViewComparer(1, SortOrder.Ascending)
+        Sorter.NumericFields = {False, True}
+        Dim Small As New ListViewItem({"a", "20"})
+        Dim Large As New ListViewItem({"b", "300"})
+        Dim Falling As New ListViewItem({"c", "- 90"})
+        Dim Empty As New ListViewItem({"d", ""})
+        Assert.Equal(-1, Sorter.Compare(Small, Large))
+        ' The sign only marks which way the might moved; the value itself is compared.
+        Assert.Equal(1, Sorter.Compare(Falling, Small))
+        ' A row without the column, such as a summary row, still has its place.
+        Assert.Equal(-1, Sorter.Compare(Empty, Small))
+        Assert.Equal(-1, Sorter.Compare(New ListViewItem("e"), Small))
+    End Sub
+
+    <Fact>
+    Public Sub HoverSummaryCutsLongNotes()
+        ResetRealm()
+        Dim City As CityData = NewCity(9, "ann")
+        City.Notes = New String("x"c, 320)
+        Citys.Add(City)
+        Using frm As New frmCityListing
+            frm.CreateControl()
+            frm.RefreshList()
+            Dim Row As ListViewItem = frm.ListView1.Items(0)
+            Dim Where As Point = Row.Bounds.Location + New Size(2, 2)
+            GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.ListView1, {New MouseEventArgs(MouseButtons.None, 0, Where.X, Where.Y, 0)})
+            Assert.EndsWith(New String("x"c, 250) & "...", Row.ToolTipText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CityReportEstimatesProductionBetweenScouts()
+        ResetRealm()
+        Citys.Add(NewCity(7, "ann"))
+        Dim Taken As Date = Now.AddDays(-3)
+        Reports.Add(NewScout(7, 21, Taken, 50000, 0))
+        Dim Attack As New Report
+        Attack.ReportType = ReportType.Attack
+        Attack.ReportNumber = 22
+        Attack.CityCords = New Point(7, 10)
+        Attack.ReportDate = Taken.AddDays(1)
+        Attack.Loot.Gold = 10000
+        Reports.Add(Attack)
+        Reports.Add(NewScout(7, 23, Taken.AddDays(2), 80000, 0))
+
+        Using frm As New frmCityListing, Details As New frmCityReports
+            frm.RefreshList()
+            Details.ParentListing = frm
+            Details.ConnectToItem(0)
+            Dim Production As ListViewItem = Details.ListView1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Production")
+            ' 80,000 less 50,000, with the 10,000 taken in between added back, over 48 hours.
+            Assert.Equal((40000 / 48).ToString("#,##0"), Production.SubItems(2).Text)
+        End Using
+    End Sub
+
 End Class

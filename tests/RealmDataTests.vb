@@ -66,6 +66,14 @@ Public Class RealmDataTests
         Assert.Equal(1500, Reports(0).Loot.Gold)
         Assert.Equal("Report No: 4821", Reports(0).ReportText)
         Assert.Equal(Rule, LootRules(0))
+
+        ' The last city and the last report, once removed, stay removed.
+        Citys.Clear()
+        Reports.Clear()
+        SaveData()
+        LoadData(Nothing, Nothing)
+        Assert.Empty(Citys)
+        Assert.Empty(Reports)
     End Sub
 
     <Fact>
@@ -101,6 +109,32 @@ Public Class RealmDataTests
 
         Assert.Equal(3, Citys.Count)
         Assert.Equal(New List(Of LootNotifyOptions) From {Rule}, LootRules)
+    End Sub
+
+    <Fact>
+    Public Sub LoadDataReadsAVersion1CitiesFile()
+        CurrentRealm = "TestRealm" & Guid.NewGuid.ToString("N")
+        Dim Seen As String = Today.ToString
+        IO.File.WriteAllText(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(CityData).Assembly.Location), CurrentRealm & ".cities"),
+            "KingdomsOfCamelot|cities|1" & vbCrLf & "120|45|" & Seen & "|" & Seen & "|1|0" & vbCrLf & "121|46|" & Seen & "|" & Seen & "|0|2" & vbCrLf)
+        LootRules = Nothing : MyCities = Nothing : Players = Nothing
+
+        LoadData(Nothing, Nothing)
+
+        Assert.Equal(2, Citys.Count)
+        Assert.Equal(2, Citys(1).NumAttacks)
+        Assert.Equal("", Players.Single.Name)
+    End Sub
+
+    <Fact>
+    Public Sub SelectRealmKeepsTheRealmItIsGiven()
+        Realms = New List(Of String) From {"Avalon", "Camelot"}
+        Using frm As New frmSelectRealm
+            frm.SelectedRealm = "Camelot"
+            frm.Show()
+            frm.OK_Button.PerformClick()
+            Assert.Equal("Camelot", frm.SelectedRealm)
+        End Using
     End Sub
 
 End Class

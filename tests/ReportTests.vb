@@ -13,7 +13,9 @@ Public Class ReportTests
         "Title: Baron" & vbCrLf & "Alliance: Knights" & vbCrLf & "Coordinates: (7, 9)" & vbCrLf
     Private Const ProfileText As String = "Profile" & vbCrLf & "Lord dave" & vbCrLf & "Might: 52000" & vbCrLf & "Title: Knight" & vbCrLf &
         "Alliance: Knights" & vbCrLf & "Status: Normal" & vbCrLf & "City: Keep" & vbCrLf & "Coordinates: (200, 20)" & vbCrLf
-    Private Const AllianceText As String = "Round Table" & vbCrLf & "Lord erin" & vbTab & vbTab & vbTab & "2" & vbTab & vbTab & vbTab &
+    ' 22 troop rows: the attacker's and the defender's tables.
+    Private Shared ReadOnly TroopRows As String = String.Concat(Enumerable.Range(1, 22).Select(Function(i) "Troop" & Chr(64 + i) & " 10 5" & vbCrLf))
+    Private Const AllianceText As String = "ROUND TABLE" & vbCrLf & "Lord erin" & vbTab & vbTab & vbTab & "2" & vbTab & vbTab & vbTab &
         "41000" & vbTab & vbTab & vbTab & "(400,50) (401,51)" & vbCrLf
 
     <Fact>
@@ -40,6 +42,10 @@ Public Class ReportTests
             Assert.Equal(0, frm.ReportedLoot.Stone)
             Assert.Equal(2, frm.TroopData.Length)
             Assert.Equal(320, frm.TroopData(0).AfterValue)
+
+            frm.TextBox1.Text = AttackText & TroopRows
+            Assert.Equal(24, frm.TroopData.Length)
+            Assert.Equal("TroopV", frm.TroopData(23).Name)
         End Using
     End Sub
 
@@ -70,11 +76,19 @@ Public Class ReportTests
             Assert.Equal("Found new wild.", Copy(Watcher, WildText))
             Assert.Equal("New city added.", Copy(Watcher, ProfileText))
             Assert.Equal("Parsed Alliance Summary Page.", Copy(Watcher, AllianceText))
+            ' Pages of owners already listed, unchanged, add no second player.
+            Copy(Watcher, WildText)
+            Copy(Watcher, ProfileText)
+            Copy(Watcher, AllianceText)
+            ' A page with a place and a date but no report number is passed over, watching goes
+            ' on, and a report with many troop rows is read.
+            Copy(Watcher, "Attack on (310,62)" & vbCrLf & "Mar 6, 09:15 AM" & vbCrLf)
+            Assert.Equal("Attack report # 48215 saved.", Copy(Watcher, AttackText.Replace("48214", "48215").Replace("300,61", "302,63") & TroopRows))
             ' Copied twice: the second copy is skipped, so the counts below stay at one.
             Copy(Watcher, ScoutText)
         End Using
 
-        Assert.Equal(2, Reports.Count)
+        Assert.Equal(3, Reports.Count)
         Assert.Equal(1, CityAt(120, 45).NumScouts)
         Assert.Equal("bob", CityAt(120, 45).OwnerName)
         Assert.Equal(1, CityAt(300, 61).NumAttacks)
@@ -84,7 +98,10 @@ Public Class ReportTests
         Assert.Equal(New Point(7, 9), Wilds.Single.Cords)
         Assert.Equal("Knights", Players.Find(Function(p) p.Name = "alice").Alliance)
         Assert.Equal(52000, Players.Find(Function(p) p.Name = "dave").CurrentMight)
-        Assert.Equal("Round Table", Players.Find(Function(p) p.Name = "erin").Alliance)
+        Assert.Equal("ROUND TABLE", Players.Find(Function(p) p.Name = "erin").Alliance)
+        Assert.Equal(1, Players.FindAll(Function(p) p.Name = "alice").Count)
+        Assert.Equal(1, Players.FindAll(Function(p) p.Name = "dave").Count)
+        Assert.Equal(1, Players.FindAll(Function(p) p.Name = "erin").Count)
     End Sub
 
     <Fact>

@@ -73,9 +73,10 @@ Class ListViewComparer
             'Handle sort of numbers
             If NumericFields(m_ColumnNumber) Then
                 'Remove + (considered higher than -)
-                Select Case string_x.Substring(0, 1)
+                Select Case Left(string_x, 1)
                     ' Strips a leading sign and the space after it, so "+ 300" and "-300" both
-                    ' become "300" and the sign never affects order.
+                    ' become "300" and the sign never affects order. An empty cell has no first
+                    ' character and is left as it is.
                     Case "+"
                         string_x = string_x.TrimStart("+"c)
                         string_x = string_x.TrimStart(" "c)
@@ -84,7 +85,7 @@ Class ListViewComparer
                         string_x = string_x.TrimStart(" "c)
                 End Select
                 'Remove +
-                Select Case string_y.Substring(0, 1)
+                Select Case Left(string_y, 1)
                     Case "+"
                         string_y = string_y.TrimStart("+"c)
                         string_y = string_y.TrimStart(" "c)

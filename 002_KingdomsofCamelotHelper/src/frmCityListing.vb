@@ -750,9 +750,9 @@ Public Class frmCityListing
                 If Not Entry.Notes Is Nothing Then
                     tmp = tmp & "---------------------------------------" & vbCrLf
                     ' Notes longer than 300 characters are cut at the first space at or after
-                    ' index 250, and "..." is appended.
+                    ' index 250, or at index 250 when no space follows it, and "..." is appended.
                     If (Entry.Notes.Length > 300) Then
-                        tmp = tmp & Entry.Notes.Substring(0, Entry.Notes.IndexOf(" ", 250)) & "..."
+                        tmp = tmp & Entry.Notes.Substring(0, Math.Max(250, Entry.Notes.IndexOf(" ", 250))) & "..."
                     Else
                         tmp = tmp & Entry.Notes
                     End If
@@ -852,6 +852,7 @@ Public Class frmCityListing
                 fromCity.CityName = sMessage
                 Citys.Add(fromCity)
                 SaveData()
+                RefreshList()
                 MsgBox("City name has been modified")
             End If
 
@@ -885,7 +886,7 @@ Public Class frmCityListing
                         For Each tPeep As People In Players
                             ' Players are matched ignoring case, and only the first match is
                             ' updated.
-                            If (tPeep.Name.ToUpper = City.OwnerName.ToUpper) Then
+                            If (tPeep.Name.ToUpper = UCase(City.OwnerName)) Then
                                 Players.Remove(tPeep)
                                 tPeep.IsActive = True
                                 Players.Add(tPeep)
@@ -926,7 +927,7 @@ Public Class frmCityListing
                         City.DateSetActive = Now
                         Citys.Add(City)
                         For Each tPeeps As People In Players
-                            If (tPeeps.Name.ToUpper = City.OwnerName.ToUpper) Then
+                            If (tPeeps.Name.ToUpper = UCase(City.OwnerName)) Then
                                 Players.Remove(tPeeps)
                                 tPeeps.IsActive = False
                                 Players.Add(tPeeps)
@@ -1278,8 +1279,9 @@ Public Class frmCityListing
 
     ''' <summary>
     ''' Marks every selected city as having a scout or attack on the way, stamps the time, and moves
-    ''' the row into Sent in purple without rebuilding the list. RefreshList keeps such cities in
-    ''' Sent until EnterSingleReport records a new report for them and clears the flag.
+    ''' the row into Sent in purple without rebuilding the list; a row with no stored city is left
+    ''' as it is. RefreshList keeps such cities in Sent until EnterSingleReport records a new report
+    ''' for them and clears the flag.
     ''' </summary>
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         Dim fromCity As CityData
@@ -1292,6 +1294,7 @@ Public Class frmCityListing
                 Try
                     tmpCords.X = Integer.Parse(.SubItems(1).Text)
                     tmpCords.Y = Integer.Parse(.SubItems(2).Text)
+                    bFound = False
 
                     For Each City As CityData In Citys
                         If (City.CityCords = tmpCords) Then
@@ -1302,6 +1305,7 @@ Public Class frmCityListing
                     Next
                     If Not (bFound) Then
                         MsgBox("Failed to find city with cordinates of " & tmpCords.ToString)
+                        Continue For
                     End If
                     Citys.Remove(fromCity)
                     fromCity.ScoutOrAttackSent = True
@@ -1326,9 +1330,9 @@ Public Class frmCityListing
     End Sub
 
     ''' <summary>
-    ''' After confirmation, removes the stored report whose number matches _LastReport, disables the
-    ''' undo item and rebuilds the list. Exit For right after Remove stops enumerating Reports once
-    ''' it has changed.
+    ''' After confirmation, removes the stored report whose number matches _LastReport, saves,
+    ''' disables the undo item and rebuilds the list. Exit For right after Remove stops enumerating
+    ''' Reports once it has changed.
     ''' </summary>
     Private Sub UndoLastReportToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoLastReportToolStripMenuItem1.Click
         Me.TopMost = False
@@ -1338,6 +1342,7 @@ Public Class frmCityListing
         For Each Entry As Report In Reports
             If Entry.ReportNumber = _LastReport Then
                 Reports.Remove(Entry)
+                SaveData()
                 UndoLastReportToolStripMenuItem1.Enabled = False
                 RefreshList()
                 Exit For
@@ -1348,8 +1353,9 @@ Public Class frmCityListing
 
     ''' <summary>
     ''' Deletes each selected city and every report at its coordinates, asking for confirmation per
-    ''' city. Answering No returns at once, leaving that city and the rest of the selection in
-    ''' place. Data is saved and the list rebuilt once at the end.
+    ''' city. Answering No saves the deletions made so far, rebuilds the list and returns, leaving
+    ''' that city and the rest of the selection in place. Otherwise data is saved and the list
+    ''' rebuilt once at the end.
     ''' </summary>
     Private Sub DeleteCityToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteCityToolStripMenuItem.Click
         Dim tmpCords As Point
@@ -1364,6 +1370,8 @@ Public Class frmCityListing
 
                     If (MsgBox("Are you sure you want to delete the city located at: ", MsgBoxStyle.YesNo) = MsgBoxResult.No) Then
                         ListView1.EndUpdate()
+                        SaveData()
+                        RefreshList()
                         Exit Sub
                     End If
                     For Each City As CityData In Citys
@@ -2033,7 +2041,7 @@ Public Class frmCityListing
     ''' Asks for confirmation, then removes the report numbered _LastReport, disables the undo item
     ''' and rebuilds the list.
     ''' </summary>
-    Private Sub UndoLastReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoLastReportToolStripMenuItem1.Click
+    Private Sub UndoLastReportToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.TopMost = False
         If (MsgBox("Are you sure you want to remove the last report you entered? Report Number " & _LastReport.ToString, MsgBoxStyle.YesNo) = MsgBoxResult.No) Then
             Exit Sub

@@ -223,10 +223,10 @@ Public Class frmCityReports
                             'This scout report is newer than the last one loaded
                             If LastScoutReportDate > NextScoutReportDate Then
                                 NextScoutReportDate = LastScoutReportDate
-                                ' When a report is shifted into Next this way, Next takes the
-                                ' estimated stock, after attack deductions, not the raw scout
-                                ' loot.
-                                NextScoutReportLoot = LastScoutReportLootEstimated
+                                ' When a report is shifted into Next this way, Next takes its raw
+                                ' scout loot, as the attacks between the two are added back
+                                ' below.
+                                NextScoutReportLoot = LastScoutReportLoot
                                 NextScoutReportNumber = LastScoutReportNumber
                             End If
 

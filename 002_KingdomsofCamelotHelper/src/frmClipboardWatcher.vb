@@ -279,10 +279,11 @@ Public Class frmClipboardWatcher
                 If WildData.Owner.Length > 0 Then  'do not look for the wild information in the player list as wild animals are moving targets.
                     For Each player As People In Players
                         If player.Name.ToUpper = WildData.Owner.ToUpper Then   'update player information
-                            ' Only a changed alliance or might counts as an update. The entry is
-                            ' removed and re-added, which moves it to the end of Players, and the
-                            ' loop exits straight after so the changed list is not enumerated
-                            ' further. bPlayerFound is set only on this path.
+                            ' A listed owner is never added again. Only a changed alliance or
+                            ' might counts as an update. The entry is removed and re-added, which
+                            ' moves it to the end of Players, and the loop exits straight after so
+                            ' the changed list is not enumerated further.
+                            bPlayerFound = True
                             If player.Alliance.ToUpper <> match.Groups("Alliance").Value.ToUpper OrElse player.CurrentMight <> match.Groups("Might").Value Then
                                 Players.Remove(player)
                                 player.Alliance = match.Groups("Alliance").Value
@@ -379,6 +380,7 @@ Public Class frmClipboardWatcher
                 Dim bPlayerFound As Boolean = False
                 For Each player As People In Players
                     If player.Name.ToUpper = SingleCity.OwnerName.ToUpper Then   'update player info
+                        bPlayerFound = True
                         If player.Alliance.ToUpper <> match.Groups("Alliance").Value.ToUpper OrElse player.CurrentMight <> match.Groups("Might").Value Then
                             Players.Remove(player)
                             player.Alliance = match.Groups("Alliance").Value
@@ -468,6 +470,7 @@ Public Class frmClipboardWatcher
                     Dim bPlayerFound As Boolean = False
                     For Each player As People In Players
                         If player.Name.ToUpper = match.Groups("Name").Value.ToUpper Then   'update player info
+                            bPlayerFound = True
                             If player.Alliance.ToUpper <> strAlliance OrElse player.CurrentMight <> match.Groups("Might").Value Then
                                 Players.Remove(player)
                                 player.Alliance = strAlliance
@@ -598,7 +601,12 @@ Public Class frmClipboardWatcher
         ' The number is checked against the saved Reports before anything is recorded. Copying the
         ' same report twice therefore changes nothing, returns Unknown and leaves the clipboard in
         ' place.
-        ReportNumber = Double.Parse(match.Groups(1).Value)
+        Try
+            ReportNumber = Double.Parse(match.Groups(1).Value)
+        Catch ex As Exception
+            Label2.Text = "Unknown information detected."
+            Return ParseType.Unknown
+        End Try
         For Each rep As Report In Reports
             If rep.ReportNumber = ReportNumber Then
                 Label2.Text = "Report:" & ReportNumber.ToString & " has already been entered. Skipping."
@@ -698,12 +706,13 @@ Public Class frmClipboardWatcher
             ' Troop rows are a name with before and after counts: 'Archers 500 320' gives Name
             ' Archers, BeforeValue 500 and AfterValue 320.
             match = System.Text.RegularExpressions.Regex.Match(InString, "(?<Name>[a-zA-Z]+)\s+(?<Before>[0-9]+)\s+(?<After>[0-9]+)")
-            ' ReDim with 20 gives 21 slots, indexes 0 to 20. The ReDim Preserve below trims the
-            ' array to the rows found, and with no rows Counter - 1 is -1, which leaves an empty
-            ' array.
+            ' ReDim with 20 gives 21 slots, indexes 0 to 20, and it grows by one for each row
+            ' past them. The ReDim Preserve below trims the array to the rows found, and with no
+            ' rows Counter - 1 is -1, which leaves an empty array.
             ReDim TroopData(20)
             Dim Counter As Int16 = 0
             While match.Success
+                If Counter > UBound(TroopData) Then ReDim Preserve TroopData(Counter)
                 TroopData(Counter).Name = match.Groups(1).Value
                 TroopData(Counter).BeforeValue = match.Groups(2).Value
                 TroopData(Counter).AfterValue = match.Groups(3).Value

@@ -425,7 +425,8 @@ Public Class frmEnterReport
             ReDim Me.TroopData(20)
             While data.Success
                 ' x starts at 0, and ReDim TroopData(20) gives slots 0 to 20, i.e. room for 21
-                ' matches.
+                ' matches; each match past them adds a slot.
+                If x > UBound(Me.TroopData) Then ReDim Preserve Me.TroopData(x)
                 Me.TroopData(x).Name = data.Groups(1).Value
                 Me.TroopData(x).BeforeValue = data.Groups(2).Value
                 Me.TroopData(x).AfterValue = data.Groups(3).Value

@@ -90,9 +90,10 @@ Public Class frmMap
 
     Private Sub RedrawMap()
         Me.Enabled = False
-        ' The bitmap grows with zoom, for example 749 * 4 = 2996 pixels square at scale 4;
-        ' AutoSize resizes the PictureBox so Panel1 scrolls.
-        PictureBox1.Image = New Bitmap(749 * ZoomScale, 749 * ZoomScale)
+        ' The bitmap grows with zoom, for example 750 * 4 = 3000 pixels square at scale 4;
+        ' AutoSize resizes the PictureBox so Panel1 scrolls. The bitmap it replaces is released.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
+        PictureBox1.Image = New Bitmap(750 * ZoomScale, 750 * ZoomScale)
         Using G As Graphics = Graphics.FromImage(PictureBox1.Image)
             With G
                 .Clear(Color.White)
@@ -109,11 +110,13 @@ Public Class frmMap
                             ' between tiles, e.g. at scale 4 tile (10, 5) fills a 3 by 3 square at
                             ' (40, 20).
                             If ZoomScale > 1 Then
-                                Dim TileBox As New SolidBrush(MapData(x, y).Color)
-                                .FillRectangle(TileBox, New Rectangle(CShort(x * ZoomScale), CShort(y * ZoomScale), ZoomScale - 1, ZoomScale - 1))
+                                Using TileBox As New SolidBrush(MapData(x, y).Color)
+                                    .FillRectangle(TileBox, New Rectangle(CShort(x * ZoomScale), CShort(y * ZoomScale), ZoomScale - 1, ZoomScale - 1))
+                                End Using
                             Else
-                                Dim TilePen As New Pen(MapData(x, y).Color)
-                                .DrawRectangle(TilePen, New Rectangle(CShort(x * ZoomScale), CShort(y * ZoomScale), ZoomScale, ZoomScale))
+                                Using TilePen As New Pen(MapData(x, y).Color)
+                                    .DrawRectangle(TilePen, New Rectangle(CShort(x * ZoomScale), CShort(y * ZoomScale), ZoomScale, ZoomScale))
+                                End Using
                             End If
                         End If
                     Next

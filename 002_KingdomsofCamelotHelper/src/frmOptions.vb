@@ -40,6 +40,7 @@ Public Class frmOptions
             SaveData()
             MsgBox("City has been added")
         End If
+        NewCity.Dispose()
 
     End Sub
 
@@ -61,6 +62,7 @@ Public Class frmOptions
                 MyCities.Remove(x)
                 MsgBox("Your city has been removed")
                 RefreshLists()
+                SaveData()
                 ' Leaving straight after Remove means the loop never steps on through the
                 ' collection it has just changed.
                 Exit Sub
@@ -139,6 +141,7 @@ Public Class frmOptions
                 End If
             Next
         End If
+        EditCity.Dispose()
 
     End Sub
 
@@ -167,8 +170,8 @@ Public Class frmOptions
     End Sub
 
     ''' <summary>
-    ''' Opens the rule dialog modally, and only on OK builds a new rule from its four values and
-    ''' appends it to LootRules.
+    ''' Opens the rule dialog modally, and only on OK builds a new rule from its four values,
+    ''' appends it to LootRules and saves.
     ''' </summary>
     Private Sub cmdAddRule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddRule.Click
         Dim NewRule As New frmLootRule
@@ -189,9 +192,11 @@ Public Class frmOptions
             NewRule.Dispose()
             LootRules.Add(y)
             RefreshLists()
+            SaveData()
             MsgBox("New rule has been created.")
 
         End If
+        NewRule.Dispose()
 
     End Sub
 
@@ -259,5 +264,6 @@ Public Class frmOptions
             EditRUle.Dispose()
             MsgBox("Loot rule has been modified")
         End If
+        EditRUle.Dispose()
     End Sub
 End Class

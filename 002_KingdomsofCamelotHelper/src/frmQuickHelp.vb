@@ -44,7 +44,8 @@ Public Class frmQuickHelp
                     If Not tip.StartsWith("#") Then
                         ' Turns the text escapes \\, \n and \t into a backslash, a line break and
                         ' a tab, so one file line can hold a multi-line tip.
-                        Tips.Add(tip.Replace("\\", "\").Replace("\n", vbCrLf).Replace("\t", vbTab))
+                        ' The \\ escape is held as a null character until the others are read.
+                        Tips.Add(tip.Replace("\\", vbNullChar).Replace("\n", vbCrLf).Replace("\t", vbTab).Replace(vbNullChar, "\"))
                     End If
                 End If
 

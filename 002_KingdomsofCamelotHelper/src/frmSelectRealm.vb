@@ -2,7 +2,7 @@ Public Class frmSelectRealm
 
     ''' <summary>
     ''' Holds the chosen realm. It is updated only by OK or by the SelectedRealm setter, so Cancel
-    ''' leaves the previous value for the caller to read.
+    ''' leaves the previous value for the caller to read. Load selects it in the refilled list.
     ''' </summary>
     Dim _Realm As String
 
@@ -36,6 +36,8 @@ Public Class frmSelectRealm
         For Each stemp In Realms
             ComboBox1.Items.Add(stemp)
         Next
+        ' Selects the realm the caller set before the list was filled.
+        ComboBox1.Text = _Realm
     End Sub
 
     Private Sub cmdAddRealm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddRealm.Click

@@ -207,8 +207,9 @@ Public Module modMain
         Writer.Close()
         Writer.Dispose()
         ' Version 3 layout: 13 '|'-separated fields, numbered in the trailing comments. Field n is
-        ' read back as Data(n-1).
-        If Citys IsNot Nothing AndAlso Citys.Count > 0 Then
+        ' read back as Data(n-1). An empty list is written too, so a removed last city stays
+        ' removed.
+        If Citys IsNot Nothing Then
             FilePath = My.Application.Info.DirectoryPath
             FileName = FilePath.TrimEnd("\") & "\" & CurrentRealm & ".cities"
             If IO.File.Exists(FileName) = True Then
@@ -308,7 +309,8 @@ Public Module modMain
         Dim sorter As New Sorter(Of Report)
         sorter.SortString = "ReportDate"
         Reports.Sort(sorter)
-        If Reports IsNot Nothing AndAlso Reports.Count > 0 Then
+        ' An empty list is written too, so an undone last report stays removed.
+        If Reports IsNot Nothing Then
             FilePath = My.Application.Info.DirectoryPath
             FileName = FilePath.TrimEnd("\") & "\" & CurrentRealm & ".reports"
             If IO.File.Exists(FileName) = True Then
@@ -469,9 +471,9 @@ Public Module modMain
                 city.LastScout = DateTime.Parse(Data(3))
                 city.NumScouts = Integer.Parse(Data(4))
                 city.NumAttacks = Integer.Parse(Data(5))
-                ' Version 1 lines stop after the attack count. From version 2 on, might, activity,
-                ' name and optionally owner follow. A line with fewer than 12 fields gets an empty
-                ' owner.
+                ' Version 1 lines stop after the attack count, and their cities get an empty owner.
+                ' From version 2 on, might, activity, name and optionally owner follow. A line with
+                ' fewer than 12 fields gets an empty owner.
                 If TotalCount >= 2 Then
                     city.Might = Integer.Parse(Data(6))
                     city.LastMight = Integer.Parse(Data(7))
@@ -483,6 +485,8 @@ Public Module modMain
                     Else
                         city.OwnerName = ""
                     End If
+                Else
+                    city.OwnerName = ""
                 End If
                 ' Only version 3 lines carry the Base64 notes in the thirteenth field.
                 If TotalCount > 2 Then city.Notes = FromBase64(Data(12))
@@ -666,7 +670,7 @@ Public Module modMain
                 foundplayer = False
                 For Each pers As People In Players
                     ' Matching ignores case. Every city therefore needs a non-null OwnerName,
-                    ' which cities read from a version 2 or later file always have.
+                    ' which LoadData gives each city it reads.
                     If pers.Name.ToUpper = city.OwnerName.ToUpper Then
                         person = pers
                         foundplayer = True
