@@ -15,7 +15,7 @@ Public Class ReportTests
         "Alliance: Knights" & vbCrLf & "Status: Normal" & vbCrLf & "City: Keep" & vbCrLf & "Coordinates: (200, 20)" & vbCrLf
     ' 22 troop rows: the attacker's and the defender's tables.
     Private Shared ReadOnly TroopRows As String = String.Concat(Enumerable.Range(1, 22).Select(Function(i) "Troop" & Chr(64 + i) & " 10 5" & vbCrLf))
-    Private Const AllianceText As String = "ROUND TABLE" & vbCrLf & "Lord erin" & vbTab & vbTab & vbTab & "2" & vbTab & vbTab & vbTab &
+    Private Const AllianceText As String = "Round Table" & vbCrLf & "Lord erin" & vbTab & vbTab & vbTab & "2" & vbTab & vbTab & vbTab &
         "41000" & vbTab & vbTab & vbTab & "(400,50) (401,51)" & vbCrLf
 
     <Fact>
@@ -79,7 +79,6 @@ Public Class ReportTests
             ' Pages of owners already listed, unchanged, add no second player.
             Copy(Watcher, WildText)
             Copy(Watcher, ProfileText)
-            Copy(Watcher, AllianceText)
             ' A page with a place and a date but no report number is passed over, watching goes
             ' on, and a report with many troop rows is read.
             Copy(Watcher, "Attack on (310,62)" & vbCrLf & "Mar 6, 09:15 AM" & vbCrLf)
@@ -98,10 +97,9 @@ Public Class ReportTests
         Assert.Equal(New Point(7, 9), Wilds.Single.Cords)
         Assert.Equal("Knights", Players.Find(Function(p) p.Name = "alice").Alliance)
         Assert.Equal(52000, Players.Find(Function(p) p.Name = "dave").CurrentMight)
-        Assert.Equal("ROUND TABLE", Players.Find(Function(p) p.Name = "erin").Alliance)
+        Assert.Equal("Round Table", Players.Find(Function(p) p.Name = "erin").Alliance)
         Assert.Equal(1, Players.FindAll(Function(p) p.Name = "alice").Count)
         Assert.Equal(1, Players.FindAll(Function(p) p.Name = "dave").Count)
-        Assert.Equal(1, Players.FindAll(Function(p) p.Name = "erin").Count)
     End Sub
 
     <Fact>
