@@ -195,8 +195,9 @@ Public Class frmOptions
             SaveData()
             MsgBox("New rule has been created.")
 
+        Else
+            NewRule.Dispose()
         End If
-        NewRule.Dispose()
 
     End Sub
 
@@ -263,7 +264,8 @@ Public Class frmOptions
             SaveData()
             EditRUle.Dispose()
             MsgBox("Loot rule has been modified")
+        Else
+            EditRUle.Dispose()
         End If
-        EditRUle.Dispose()
     End Sub
 End Class
