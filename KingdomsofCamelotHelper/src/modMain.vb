@@ -18,8 +18,8 @@ Public Module modMain
     ''' </summary>
     Public MyCities As List(Of CityData)
     ''' <summary>
-    ''' LoadData appends rules read from the settings file to whatever is already here and never
-    ''' clears it. A default rule is added only while the list is still empty.
+    ''' LoadData replaces it with the rules read from the settings file, or with one default rule
+    ''' when the file holds none.
     ''' </summary>
     Public LootRules As List(Of LootNotifyOptions)
     ''' <summary>
@@ -170,9 +170,10 @@ Public Module modMain
     End Function
 
     ''' <summary>
-    ''' Writes the realm's data to up to five text files. The settings file is always written. The
-    ''' cities, wilds, players and reports files are written only when their list has entries, so an
-    ''' empty list leaves any earlier file in place. Each file opens with a
+    ''' Writes the realm's data to up to five text files. The settings file is always written, and
+    ''' the cities and reports files whenever their list exists. The wilds and players files are
+    ''' written only when their list has entries, so an empty list leaves any earlier file in
+    ''' place. Each file opens with a
     ''' "KingdomsOfCamelot|kind|version" header whose trailing number LoadData uses to pick the line
     ''' layout.
     ''' </summary>
