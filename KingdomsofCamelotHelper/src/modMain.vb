@@ -351,7 +351,7 @@ Public Module modMain
         Dim Reader As IO.StreamReader
         Dim FilePath As String = My.Application.Info.DirectoryPath
         Dim FileName As String = FilePath.TrimEnd("\") & "\" & CurrentRealm & ".settings"
-        Dim TotalCount As Integer
+        Dim citiesversion As Integer
         Dim R As String
         Dim Pers As People
         Dim Data() As String
@@ -443,9 +443,9 @@ Public Module modMain
             Dim city As New CityData
             R = Reader.ReadLine
             Data = R.Split("|")
-            ' Despite its name, this holds the header's trailing version number, 3 for files
-            ' written by SaveData. It selects which fields each line carries.
-            TotalCount = Integer.Parse(Data(Data.Length - 1))
+            ' The header's trailing version number, 3 for files written by SaveData, selects which
+            ' fields each line carries.
+            citiesversion = Integer.Parse(Data(Data.Length - 1))
             Do While Reader.EndOfStream = False
                 If PercentProgressBar IsNot Nothing AndAlso PercentProgressBar.Visible = True Then
                     PercentProgressBar.Value = CType(Reader.BaseStream.Position * ProgressFactor, Single)
@@ -475,7 +475,7 @@ Public Module modMain
                 ' Version 1 lines stop after the attack count, and their cities get an empty owner.
                 ' From version 2 on, might, activity, name and optionally owner follow. A line with
                 ' fewer than 12 fields gets an empty owner.
-                If TotalCount >= 2 Then
+                If citiesversion >= 2 Then
                     city.Might = Integer.Parse(Data(6))
                     city.LastMight = Integer.Parse(Data(7))
                     city.IsActive = Boolean.Parse(Data(8))
@@ -490,7 +490,7 @@ Public Module modMain
                     city.OwnerName = ""
                 End If
                 ' Only version 3 lines carry the Base64 notes in the thirteenth field.
-                If TotalCount > 2 Then city.Notes = FromBase64(Data(12))
+                If citiesversion > 2 Then city.Notes = FromBase64(Data(12))
                 Citys.Add(city)
             Loop
             Reader.Close()
