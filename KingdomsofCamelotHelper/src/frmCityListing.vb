@@ -1064,13 +1064,13 @@ Public Class frmCityListing
                         ' 32,767.
                         Me.WindowState = CType(Int16.Parse(lItems(1)), FormWindowState)
                     Case "WINDOWWIDTH_CITYLISTING"
-                        Me.Width = CType(Int16.Parse(lItems(1)), Int32)
+                        Me.Width = Int16.Parse(lItems(1))
                     Case "WINDOWHEIGHT_CITYLISTING"
-                        Me.Height = CType(Int16.Parse(lItems(1)), Int32)
+                        Me.Height = Int16.Parse(lItems(1))
                     Case "WINDOWTOP_CITYLISTING"
-                        Me.Top = CType(Int16.Parse(lItems(1)), Int32)
+                        Me.Top = Int16.Parse(lItems(1))
                     Case "WINDOWLEFT_CITYLISTING"
-                        Me.Left = CType(Int16.Parse(lItems(1)), Int32)
+                        Me.Left = Int16.Parse(lItems(1))
                 End Select
             End While
             oRead.Close()

@@ -111,11 +111,11 @@ Public Class frmMap
                             ' (40, 20).
                             If ZoomScale > 1 Then
                                 Using TileBox As New SolidBrush(MapData(x, y).Color)
-                                    .FillRectangle(TileBox, New Rectangle(CShort(x * ZoomScale), CShort(y * ZoomScale), ZoomScale - 1, ZoomScale - 1))
+                                    .FillRectangle(TileBox, New Rectangle(x * ZoomScale, y * ZoomScale, ZoomScale - 1, ZoomScale - 1))
                                 End Using
                             Else
                                 Using TilePen As New Pen(MapData(x, y).Color)
-                                    .DrawRectangle(TilePen, New Rectangle(CShort(x * ZoomScale), CShort(y * ZoomScale), ZoomScale, ZoomScale))
+                                    .DrawRectangle(TilePen, New Rectangle(x * ZoomScale, y * ZoomScale, ZoomScale, ZoomScale))
                                 End Using
                             End If
                         End If

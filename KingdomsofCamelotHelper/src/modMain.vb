@@ -236,12 +236,12 @@ Public Module modMain
                 If City.CityName Is Nothing Then
                     newline = newline & "Unknown" & "|" '11
                 Else
-                    newline = newline & City.CityName.ToString & "|" '11
+                    newline = newline & City.CityName & "|" '11
                 End If
                 If City.OwnerName Is Nothing Then
                     newline = newline & "Unknown" & "|" '12
                 Else
-                    newline = newline & City.OwnerName.ToString & "|" '12
+                    newline = newline & City.OwnerName & "|" '12
                 End If
                 ' Notes are Base64-encoded so any '|' or line break in them cannot split the
                 ' record. A Nothing note leaves field 13 empty, and FromBase64 of "" gives "".
@@ -271,8 +271,8 @@ Public Module modMain
                 Writer.Write(Wild.NumAttacks.ToString & ":")
                 ' Only the short date is kept. LoadData checks each date with IsDate before
                 ' parsing, so a value that does not parse becomes Nothing instead.
-                Writer.Write(Wild.LastAttack.ToShortDateString.ToString & ":")
-                Writer.Write(Wild.LastUpdated.ToShortDateString.ToString & vbCrLf)
+                Writer.Write(Wild.LastAttack.ToShortDateString & ":")
+                Writer.Write(Wild.LastUpdated.ToShortDateString & vbCrLf)
             Next
             Writer.Close()
         End If
@@ -288,12 +288,12 @@ Public Module modMain
             Writer.WriteLine("KingdomsOfCamelot|" & "Players" & "|2")
             For Each Person As People In Players
                 Writer.Write("Player:" & Person.Name & ":")
-                Writer.Write(Person.LastUpdated.ToShortDateString.ToString & ":")
-                Writer.Write(Person.LastOnline.ToShortDateString.ToString & ":")
+                Writer.Write(Person.LastUpdated.ToShortDateString & ":")
+                Writer.Write(Person.LastOnline.ToShortDateString & ":")
                 ' In VB a string compared with Nothing is treated as "", so both a missing and an
                 ' empty Alliance write an empty field. That keeps the field count at ten.
                 If Person.Alliance <> Nothing Then
-                    Writer.Write(Person.Alliance.ToString & ":")
+                    Writer.Write(Person.Alliance & ":")
                 Else
                     Writer.Write(":")
                 End If
@@ -326,7 +326,7 @@ Public Module modMain
                 NewLine = NewLine & CInt(ReportRow.ReportType).ToString & "|" '2
                 NewLine = NewLine & ReportRow.CityCords.X.ToString & "|" '3
                 NewLine = NewLine & ReportRow.CityCords.Y.ToString & "|" '4
-                NewLine = NewLine & ReportRow.ReportDate.ToShortDateString.ToString & "|" '5
+                NewLine = NewLine & ReportRow.ReportDate.ToShortDateString & "|" '5
                 NewLine = NewLine & ReportRow.Loot.Gold.ToString & "|" '6
                 NewLine = NewLine & ReportRow.Loot.Ore.ToString & "|" '7
                 NewLine = NewLine & ReportRow.Loot.Wood.ToString & "|" '8
@@ -448,7 +448,7 @@ Public Module modMain
             citiesversion = Integer.Parse(Data(Data.Length - 1))
             Do While Reader.EndOfStream = False
                 If PercentProgressBar IsNot Nothing AndAlso PercentProgressBar.Visible = True Then
-                    PercentProgressBar.Value = CType(Reader.BaseStream.Position * ProgressFactor, Single)
+                    PercentProgressBar.Value = Reader.BaseStream.Position * ProgressFactor
                     PercentProgressBar.Refresh()
                     NumUpdates += 1
                     ' The label and a full parent repaint run once every 101 lines, which keeps
