@@ -92,13 +92,10 @@ Public Class LiveUpdate
     Public Function DownloadUpdate() As Boolean
 
         Dim intType As Integer
-        Dim i As Int16
         Dim urlDown As New clsUrlParser
         Dim tmpPageHTML As String
         Dim tmpLines() As String
         Dim Script As String
-        Dim tmpVars() As String
-        tmpVars = Split(strCurrentVersion, ".")
 
         tmpPageHTML = urlDown.GetPageHTML(UpdateFile)
         urlDown = Nothing
@@ -161,7 +158,6 @@ Public Class LiveUpdate
 
     Private Function RunScript(ByVal strScriptFilePath As String) As Boolean
 
-        RunScript = True
         RunScript = DownloadFile(strScriptFilePath, Application.StartupPath & "\updatescript.tmp")
 
         If RunScript = False Then Exit Function
