@@ -38,12 +38,12 @@ Public Class frmCityReports
 
             ' SortOrder.None stands for the first click on a column (marker "> ") and Ascending
             ' for the second (marker "< "); how each order sorts is left to ListViewComparer.
-            Dim x As SortOrder
+            Dim order As SortOrder
 
             ' Figure out the new sorting order.
             If OldColumn Is Nothing Then
                 ' New column. Sort ascending.
-                x = SortOrder.None
+                order = SortOrder.None
             Else
                 ' See if this is the same column.
                 If new_sorting_column.Equals(OldColumn) Then
@@ -52,13 +52,13 @@ Public Class frmCityReports
                         ' Example: clicking Gold gives "> Gold" and None; clicking Gold again
                         ' finds "> ", so it shows "< Gold" with Ascending; a third click finds "<
                         ' " and goes back to "> Gold" with None.
-                        x = SortOrder.Ascending
+                        order = SortOrder.Ascending
                     Else
-                        x = SortOrder.None
+                        order = SortOrder.None
                     End If
                 Else
                     ' New column. Sort ascending.
-                    x = SortOrder.None
+                    order = SortOrder.None
                 End If
 
                 'Remove old sort order from text
@@ -69,14 +69,14 @@ Public Class frmCityReports
             OldColumn = new_sorting_column
 
             ' Display the new sort order.
-            If x = SortOrder.None Then
+            If order = SortOrder.None Then
                 OldColumn.Text = "> " & OldColumn.Text
             Else
                 OldColumn.Text = "< " & OldColumn.Text
             End If
 
             ' Create a comparer.
-            Dim lvwColumnSorter As ListViewComparer = New ListViewComparer(e.Column, x)
+            Dim lvwColumnSorter As ListViewComparer = New ListViewComparer(e.Column, order)
 
             ' One entry per column in designer order (Type, Date, Gold, Ore, Food, Wood, Stone);
             ' adding a column means growing both arrays to match.

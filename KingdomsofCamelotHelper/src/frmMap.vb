@@ -172,11 +172,11 @@ Public Class frmMap
         CurPoint = New Point(Math.Floor(CurPoint.X / ZoomScale), Math.Floor(CurPoint.Y / ZoomScale))
         Label1.Text = CurPoint.ToString
         ListBox1.Items.Clear()
-        Dim Tmp As MapItem = MapData(CurPoint.X, CurPoint.Y)
+        Dim Tile As MapItem = MapData(CurPoint.X, CurPoint.Y)
         ListBox1.Items.Add("X: " & CurPoint.X.ToString)
         ListBox1.Items.Add("Y: " & CurPoint.Y.ToString)
-        ListBox1.Items.Add("Name: " & Tmp.Name.ToString)
-        Select Case Tmp.Type
+        ListBox1.Items.Add("Name: " & Tile.Name.ToString)
+        Select Case Tile.Type
             Case 1
                 ListBox1.Items.Add("Player City")
             Case 3
@@ -224,12 +224,12 @@ Public Class frmMap
         Static Busy As Boolean = False
         If Busy Then Exit Sub
         Busy = True
-        Dim Tmp As Long = Citys.Count + Wilds.Count
+        Dim UpdateCount As Long = Citys.Count + Wilds.Count
         ' Only a change in the combined total triggers a reload, e.g. 120 cities and 300 wilds
         ' give 420; removing one wild and adding one city keeps 420 and causes no refresh.
-        If Tmp <> _LastUpdateCount Then
+        If UpdateCount <> _LastUpdateCount Then
             DoRefresh()
-            _LastUpdateCount = Tmp
+            _LastUpdateCount = UpdateCount
         End If
         Busy = False
     End Sub

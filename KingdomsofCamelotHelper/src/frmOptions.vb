@@ -29,13 +29,13 @@ Public Class frmOptions
         NewCity.TopMost = True
         InputOK = NewCity.ShowDialog = DialogResult.OK
         If InputOK Then
-            Dim x As CityData
-            x = New CityData
-            x.CityCords.X = NewCity.txtX.Value
-            x.CityCords.Y = NewCity.txtY.Value
-            x.CityName = NewCity.txtName.Text
+            Dim City As CityData
+            City = New CityData
+            City.CityCords.X = NewCity.txtX.Value
+            City.CityCords.Y = NewCity.txtY.Value
+            City.CityName = NewCity.txtName.Text
 
-            MyCities.Add(x)
+            MyCities.Add(City)
             RefreshLists()
             SaveData()
             MsgBox("City has been added")
@@ -52,14 +52,14 @@ Public Class frmOptions
             Exit Sub
         End If
         If MsgBox("Are you sure you want to delete the selected city?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
-        Dim x As CityData
-        For Each x In MyCities
+        Dim City As CityData
+        For Each City In MyCities
             ' A row matches on its name and both coordinates, which RefreshLists writes without
             ' formatting so Integer.Parse can read them back. For example, a row "Home", "120",
             ' "45" removes the first entry named Home at (120,45), and any duplicates after it
             ' stay.
-            If x.CityName = lstCities.SelectedItems(0).Text AndAlso (x.CityCords.X = Integer.Parse(lstCities.SelectedItems(0).SubItems(1).Text) And x.CityCords.Y = Integer.Parse(lstCities.SelectedItems(0).SubItems(2).Text)) Then
-                MyCities.Remove(x)
+            If City.CityName = lstCities.SelectedItems(0).Text AndAlso (City.CityCords.X = Integer.Parse(lstCities.SelectedItems(0).SubItems(1).Text) And City.CityCords.Y = Integer.Parse(lstCities.SelectedItems(0).SubItems(2).Text)) Then
+                MyCities.Remove(City)
                 MsgBox("Your city has been removed")
                 RefreshLists()
                 SaveData()
@@ -109,30 +109,30 @@ Public Class frmOptions
             Exit Sub
         End If
 
-        Dim x As ListViewItem
-        x = lstCities.SelectedItems(0)
+        Dim Row As ListViewItem
+        Row = lstCities.SelectedItems(0)
 
         Dim EditCity As New frmPlayerCityProperties
         Dim InputOK As Boolean
 
         EditCity.TopMost = True
-        EditCity.txtName.Text = x.Text
+        EditCity.txtName.Text = Row.Text
         ' The dialog is filled from the row's displayed text, not from the stored entry.
-        EditCity.txtX.Value = Double.Parse(x.SubItems(1).Text)
-        EditCity.txtY.Value = Double.Parse(x.SubItems(2).Text)
+        EditCity.txtX.Value = Double.Parse(Row.SubItems(1).Text)
+        EditCity.txtY.Value = Double.Parse(Row.SubItems(2).Text)
         InputOK = EditCity.ShowDialog = DialogResult.OK
         If InputOK Then
-            Dim z As CityData
-            For Each z In MyCities
+            Dim City As CityData
+            For Each City In MyCities
                 ' The matching entry is removed, changed and added again, so an edited city moves
                 ' to the end of the list. If nothing matches, nothing changes and no message
                 ' appears.
-                If z.CityName = x.Text AndAlso z.CityCords.X = Double.Parse(x.SubItems(1).Text) AndAlso z.CityCords.Y = Double.Parse(x.SubItems(2).Text) Then
-                    MyCities.Remove(z)
-                    z.CityCords.X = EditCity.txtX.Value
-                    z.CityCords.Y = EditCity.txtY.Value
-                    z.CityName = EditCity.txtName.Text
-                    MyCities.Add(z)
+                If City.CityName = Row.Text AndAlso City.CityCords.X = Double.Parse(Row.SubItems(1).Text) AndAlso City.CityCords.Y = Double.Parse(Row.SubItems(2).Text) Then
+                    MyCities.Remove(City)
+                    City.CityCords.X = EditCity.txtX.Value
+                    City.CityCords.Y = EditCity.txtY.Value
+                    City.CityName = EditCity.txtName.Text
+                    MyCities.Add(City)
                     EditCity.Dispose()
                     RefreshLists()
                     SaveData()
@@ -181,16 +181,16 @@ Public Class frmOptions
         NewRule.TopMost = True
         InputOK = NewRule.ShowDialog = DialogResult.OK
         If InputOK Then
-            Dim y As LootNotifyOptions
+            Dim Rule As LootNotifyOptions
 
-            y = New LootNotifyOptions
+            Rule = New LootNotifyOptions
 
-            y.MinMight = NewRule.txtMightLow.Value
-            y.MaxMight = NewRule.txtMightHigh.Value
-            y.MinGoldAmount = NewRule.txtGold.Value
-            y.MinLootAmount = NewRule.txtResources.Value
+            Rule.MinMight = NewRule.txtMightLow.Value
+            Rule.MaxMight = NewRule.txtMightHigh.Value
+            Rule.MinGoldAmount = NewRule.txtGold.Value
+            Rule.MinLootAmount = NewRule.txtResources.Value
             NewRule.Dispose()
-            LootRules.Add(y)
+            LootRules.Add(Rule)
             RefreshLists()
             SaveData()
             MsgBox("New rule has been created.")
@@ -208,14 +208,14 @@ Public Class frmOptions
             Exit Sub
         End If
         If MsgBox("Are you sure you want to delete the selected rule?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
-        Dim x As LootNotifyOptions
+        Dim Rule As LootNotifyOptions
 
-        For Each x In LootRules
+        For Each Rule In LootRules
             ' A rule matches only when all four stored values equal the parsed column text, and
             ' only the first match is removed.
-            If x.MinMight = Double.Parse(lstLootRules.SelectedItems(0).Text) AndAlso x.MaxMight = Double.Parse(lstLootRules.SelectedItems(0).SubItems(1).Text) AndAlso x.MinGoldAmount = Double.Parse(lstLootRules.SelectedItems(0).SubItems(2).Text) AndAlso x.MinLootAmount = Double.Parse(lstLootRules.SelectedItems(0).SubItems(3).Text) Then
+            If Rule.MinMight = Double.Parse(lstLootRules.SelectedItems(0).Text) AndAlso Rule.MaxMight = Double.Parse(lstLootRules.SelectedItems(0).SubItems(1).Text) AndAlso Rule.MinGoldAmount = Double.Parse(lstLootRules.SelectedItems(0).SubItems(2).Text) AndAlso Rule.MinLootAmount = Double.Parse(lstLootRules.SelectedItems(0).SubItems(3).Text) Then
 
-                LootRules.Remove(x)
+                LootRules.Remove(Rule)
                 RefreshLists()
                 SaveData()
                 MsgBox("The selected rule has been deleted.")
@@ -229,43 +229,43 @@ Public Class frmOptions
             cmdEditRule.Enabled = False
             Exit Sub
         End If
-        Dim y As ListViewItem
-        y = lstLootRules.SelectedItems(0)
-        Dim z As LootNotifyOptions
+        Dim Row As ListViewItem
+        Row = lstLootRules.SelectedItems(0)
+        Dim Rule As LootNotifyOptions
         ' The rule is rebuilt from the row's displayed text instead of being fetched from
         ' LootRules. The Remove below therefore takes out an entry only if the collection treats
         ' this new value as equal to a stored one.
-        z = New LootNotifyOptions
-        z.MinMight = Double.Parse(y.Text)
-        z.MaxMight = Double.Parse(y.SubItems(1).Text)
-        z.MinGoldAmount = Double.Parse(y.SubItems(2).Text)
-        z.MinLootAmount = Double.Parse(y.SubItems(3).Text)
-        Dim EditRUle As New frmLootRule
-        EditRUle.TopMost = True
-        EditRUle.Text = "Modify Loot Rule"
-        EditRUle.txtGold.Value = z.MinGoldAmount
-        EditRUle.txtMightLow.Value = z.MinMight
-        EditRUle.txtMightHigh.Value = z.MaxMight
-        EditRUle.txtResources.Value = z.MinLootAmount
+        Rule = New LootNotifyOptions
+        Rule.MinMight = Double.Parse(Row.Text)
+        Rule.MaxMight = Double.Parse(Row.SubItems(1).Text)
+        Rule.MinGoldAmount = Double.Parse(Row.SubItems(2).Text)
+        Rule.MinLootAmount = Double.Parse(Row.SubItems(3).Text)
+        Dim EditRule As New frmLootRule
+        EditRule.TopMost = True
+        EditRule.Text = "Modify Loot Rule"
+        EditRule.txtGold.Value = Rule.MinGoldAmount
+        EditRule.txtMightLow.Value = Rule.MinMight
+        EditRule.txtMightHigh.Value = Rule.MaxMight
+        EditRule.txtResources.Value = Rule.MinLootAmount
         Dim InputOk As Boolean
-        InputOk = EditRUle.ShowDialog = DialogResult.OK
+        InputOk = EditRule.ShowDialog = DialogResult.OK
         If InputOk Then
             ' The rule is taken out before its fields are overwritten, because the match has to
             ' use the old values.
-            LootRules.Remove(z)
-            z.MinMight = EditRUle.txtMightLow.Value
-            z.MaxMight = EditRUle.txtMightHigh.Value
-            z.MinGoldAmount = EditRUle.txtGold.Value
-            z.MinLootAmount = EditRUle.txtResources.Value
+            LootRules.Remove(Rule)
+            Rule.MinMight = EditRule.txtMightLow.Value
+            Rule.MaxMight = EditRule.txtMightHigh.Value
+            Rule.MinGoldAmount = EditRule.txtGold.Value
+            Rule.MinLootAmount = EditRule.txtResources.Value
             ' The edited rule is appended even if nothing was removed above, and it moves to the
             ' end of the list.
-            LootRules.Add(z)
+            LootRules.Add(Rule)
             RefreshLists()
             SaveData()
-            EditRUle.Dispose()
+            EditRule.Dispose()
             MsgBox("Loot rule has been modified")
         Else
-            EditRUle.Dispose()
+            EditRule.Dispose()
         End If
     End Sub
 End Class
