@@ -125,9 +125,9 @@ Public Class frmClipboardWatcher
         ' Static flag kept across ticks. A tick that arrives while the previous one is still
         ' working, for instance when Application.DoEvents inside ParseReport pumps messages,
         ' returns at once instead of parsing the same text twice.
-        Static IsFree As Boolean = False
-        If IsFree Then Exit Sub     'dont call twice if something has the calls spaced apart.
-        IsFree = True
+        Static IsBusy As Boolean = False
+        If IsBusy Then Exit Sub     'dont call twice if something has the calls spaced apart.
+        IsBusy = True
         Static ReportFound As Boolean = False
         ' Length of the last text parsed; only the length, not the content, decides whether the
         ' clipboard has changed.
@@ -186,7 +186,7 @@ Public Class frmClipboardWatcher
         End If
         Label2.Refresh()
 
-        IsFree = False
+        IsBusy = False
     End Sub
 
     ''' <summary>
@@ -728,7 +728,6 @@ Public Class frmClipboardWatcher
             While match.Success
                 Dim Name As String = match.Groups(1).Value
                 Dim Data = match.Groups(2).Value
-                Dim Amounts() As String = Data.Split(",")
                 Select Case Name.ToUpper
                     Case "ORE" : ReportedLoot.Ore = Double.Parse(Data)
                     Case "WOOD" : ReportedLoot.Wood = Double.Parse(Data)
