@@ -176,13 +176,6 @@ Public Class frmCityListing
     ''' anything that moves items between groups.
     ''' </summary>
     Sub RefreshGroupCounts()
-        Dim Scout As Short = 0
-        Dim Attack As Short = 0
-        Dim Dont As Short = 0
-        Dim Active As Short = 0
-        Dim Sent As Short = 0
-        Dim Attacked As Short = 0
-
         For Each lItem As ListViewGroup In ListView1.Groups
             If (lItem.Header.Contains("-")) Then
                 lItem.Header = lItem.Header.Substring(0, lItem.Header.LastIndexOf("-")) & "- " & _
@@ -326,10 +319,9 @@ Public Class frmCityListing
                         ' Scans every report at this city's coordinates with a date marker that
                         ' starts at the city's last attack and only moves forward.
                         Dim LastAttack As Date = Entry.LastAttack
-                        Dim LastAttackReportNumber As Long = 0
+                        Dim LastScoutReportNumber As Long = 0
                         Dim Attacked As Boolean = False
-                        Dim LastAttackLoot As Loot = Nothing
-                        Dim LastScout As Report = Nothing
+                        Dim LastScoutLoot As Loot = Nothing
                         ' A scout newer than the marker moves the marker to its date, records its
                         ' number and loot, and drops any attack loot summed so far. An attack
                         ' newer than the marker adds its food, ore, wood and stone. Reports is
@@ -340,8 +332,8 @@ Public Class frmCityListing
                                 If (Report.ReportType = ReportType.Scout) Then
                                     If (Report.ReportDate > LastAttack) Then
                                         LastAttack = Report.ReportDate
-                                        LastAttackReportNumber = Report.ReportNumber
-                                        LastAttackLoot = Report.Loot
+                                        LastScoutReportNumber = Report.ReportNumber
+                                        LastScoutLoot = Report.Loot
                                         lLoot = Nothing
                                         Attacked = False
                                     End If
@@ -358,15 +350,15 @@ Public Class frmCityListing
                         Next
                         Dim StorageLevel As Integer = 0
                         'Modify loot by what we have attacked...
-                        If (LastAttackReportNumber > 0 And Attacked) Then
+                        If (LastScoutReportNumber > 0 And Attacked) Then
                             ' Reached when a scout was found and attacks followed it. The scout's
                             ' figures are subtracted per resource from the summed attack loot, so
                             ' 300,000 ore taken against a scout showing 500,000 gives -200,000.
                             ' Gold is left untouched.
-                            lLoot.Ore = lLoot.Ore - LastAttackLoot.Ore
-                            lLoot.Wood = lLoot.Wood - LastAttackLoot.Wood
-                            lLoot.Food = lLoot.Food - LastAttackLoot.Food
-                            lLoot.Stone = lLoot.Stone - LastAttackLoot.Stone
+                            lLoot.Ore = lLoot.Ore - LastScoutLoot.Ore
+                            lLoot.Wood = lLoot.Wood - LastScoutLoot.Wood
+                            lLoot.Food = lLoot.Food - LastScoutLoot.Food
+                            lLoot.Stone = lLoot.Stone - LastScoutLoot.Stone
                         ElseIf (Not (Attacked)) Then
                             'If we havent attacked, and we dont have any reports telling an estimated loot.
                             'just grab the previous attack loot
@@ -383,12 +375,12 @@ Public Class frmCityListing
                         End If
                         ' Packs the newest scout's number, loot and date into a Report, so
                         ' ShouldHilightCity can judge it like a stored scout report.
-                        Dim TmpReport As New Report
-                        TmpReport.ReportNumber = LastAttackReportNumber
-                        TmpReport.Loot = LastAttackLoot
-                        TmpReport.ReportDate = LastAttack
-                        If (TmpReport.ReportNumber = LastAttackReportNumber) Then
-                            If (ShouldHilightCity(Entry, TmpReport, lLoot, StorageLevel)) Then
+                        Dim NewestScout As New Report
+                        NewestScout.ReportNumber = LastScoutReportNumber
+                        NewestScout.Loot = LastScoutLoot
+                        NewestScout.ReportDate = LastAttack
+                        If (NewestScout.ReportNumber = LastScoutReportNumber) Then
+                            If (ShouldHilightCity(Entry, NewestScout, lLoot, StorageLevel)) Then
                                 ' Worth attacking. An active city goes to Active in black, and an
                                 ' inactive one goes to Attack in yellow-green, recoloured below by
                                 ' the size of its largest pile.
@@ -421,7 +413,7 @@ Public Class frmCityListing
                                 End If
                                 ' Peru marks a scout whose report carried no loot at all, with all
                                 ' five resources zero. Otherwise the row is black.
-                                If (TmpReport.Loot.Gold = 0 And TmpReport.Loot.Wood = 0 And TmpReport.Loot.Ore = 0 And TmpReport.Loot.Stone = 0 And TmpReport.Loot.Food = 0) Then
+                                If (NewestScout.Loot.Gold = 0 And NewestScout.Loot.Wood = 0 And NewestScout.Loot.Ore = 0 And NewestScout.Loot.Stone = 0 And NewestScout.Loot.Food = 0) Then
                                     lObj.ForeColor = Color.Peru
                                 Else
                                     lObj.ForeColor = Color.Black
@@ -446,19 +438,19 @@ Public Class frmCityListing
                     ' Cities that reach this point have scouts but not both more than one scout
                     ' and more than one attack. The newest scout later than the city's last attack
                     ' is found, and that stored report is then judged directly.
-                    Dim LastAttackReportNumber As Long = 0
+                    Dim LastScoutReportNumber As Long = 0
                     For Each Report As Report In Reports
                         If (Report.CityCords = Entry.CityCords AndAlso Report.ReportType = ReportType.Scout AndAlso Report.ReportDate > LastAttack) Then
                             LastAttack = Report.ReportDate
-                            LastAttackReportNumber = Report.ReportNumber
+                            LastScoutReportNumber = Report.ReportNumber
                         End If
                     Next
 
                     ' Zero means no scout is newer than the last attack. The city then gets no
                     ' group here and later falls to Scout.
-                    If (LastAttackReportNumber > 0) Then
+                    If (LastScoutReportNumber > 0) Then
                         For Each Report As Report In Reports
-                            If (Report.ReportNumber = LastAttackReportNumber) Then
+                            If (Report.ReportNumber = LastScoutReportNumber) Then
                                 If (ShouldHilightCity(Entry, Report, lLoot)) Then
                                     If (Entry.IsActive) Then
                                         lObj.Group = ListView1.Groups("Active")
@@ -507,7 +499,7 @@ Public Class frmCityListing
                 If (Entry.OwnerName Is Nothing OrElse Entry.OwnerName.Length < 1) Then
                     lObj.SubItems.Add("Unknown")
                 Else
-                    lObj.SubItems.Add(Entry.OwnerName.ToString)
+                    lObj.SubItems.Add(Entry.OwnerName)
                 End If
                 If (Not (Entry.OwnerName Is Nothing) AndAlso Entry.OwnerName.ToUpper <> "UNKNOWN") Then
                     ' Owners on the farm list are shown with an underlined row.
@@ -883,13 +875,13 @@ Public Class frmCityListing
                         City.IsActive = True
                         City.DateSetActive = Now
                         Citys.Add(City)
-                        For Each tPeep As People In Players
+                        For Each Player As People In Players
                             ' Players are matched ignoring case, and only the first match is
                             ' updated.
-                            If (tPeep.Name.ToUpper = UCase(City.OwnerName)) Then
-                                Players.Remove(tPeep)
-                                tPeep.IsActive = True
-                                Players.Add(tPeep)
+                            If (Player.Name.ToUpper = UCase(City.OwnerName)) Then
+                                Players.Remove(Player)
+                                Player.IsActive = True
+                                Players.Add(Player)
                                 Exit For
                             End If
                         Next
@@ -926,11 +918,11 @@ Public Class frmCityListing
                         City.IsActive = False
                         City.DateSetActive = Now
                         Citys.Add(City)
-                        For Each tPeeps As People In Players
-                            If (tPeeps.Name.ToUpper = UCase(City.OwnerName)) Then
-                                Players.Remove(tPeeps)
-                                tPeeps.IsActive = False
-                                Players.Add(tPeeps)
+                        For Each Player As People In Players
+                            If (Player.Name.ToUpper = UCase(City.OwnerName)) Then
+                                Players.Remove(Player)
+                                Player.IsActive = False
+                                Players.Add(Player)
                                 Exit For
                             End If
                         Next
