@@ -415,7 +415,7 @@ Public Class frmEnterReport
             Me.optAttack.Checked = True
             Me.ReportType = Kingdoms_of_Camelot_Helper.ReportType.Attack
 
-            Dim x As Short
+            Dim Counter As Short
 
             ' Matches a word followed by two whitespace-separated integers, e.g. "Scout 500 320"
             ' gives name Scout, before 500 and after 320.
@@ -424,20 +424,20 @@ Public Class frmEnterReport
             'Name is Group(1) Before is Group(2) and After is Group(3).
             ReDim Me.TroopData(20)
             While data.Success
-                ' x starts at 0, and ReDim TroopData(20) gives slots 0 to 20, i.e. room for 21
-                ' matches; each match past them adds a slot.
-                If x > UBound(Me.TroopData) Then ReDim Preserve Me.TroopData(x)
-                Me.TroopData(x).Name = data.Groups(1).Value
-                Me.TroopData(x).BeforeValue = data.Groups(2).Value
-                Me.TroopData(x).AfterValue = data.Groups(3).Value
+                ' Counter starts at 0, and ReDim TroopData(20) gives slots 0 to 20, i.e. room for
+                ' 21 matches; each match past them adds a slot.
+                If Counter > UBound(Me.TroopData) Then ReDim Preserve Me.TroopData(Counter)
+                Me.TroopData(Counter).Name = data.Groups(1).Value
+                Me.TroopData(Counter).BeforeValue = data.Groups(2).Value
+                Me.TroopData(Counter).AfterValue = data.Groups(3).Value
 
                 data = data.NextMatch
-                x += 1
+                Counter += 1
             End While
 
-            ' Trims the array to the matches actually found; with none, x is 0 and TroopData
-            ' becomes an empty array.
-            ReDim Preserve TroopData(x - 1)
+            ' Trims the array to the matches actually found; with none, Counter is 0 and
+            ' TroopData becomes an empty array.
+            ReDim Preserve TroopData(Counter - 1)
 
             For Each troop As TroopData In Me.TroopData
                 ' Only SCOUT is copied into controls, and those controls sit on the Forces tab,
@@ -464,11 +464,9 @@ Public Class frmEnterReport
             While data.Success
                 Dim name As String
                 Dim values As String
-                Dim valuesSplit() As String
 
                 name = data.Groups(1).Value
                 values = data.Groups(2).Value
-                valuesSplit = values.Split(",")
 
                 Select Case name.ToUpper
                     Case "ORE"
