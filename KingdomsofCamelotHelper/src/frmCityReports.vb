@@ -151,7 +151,6 @@ Public Class frmCityReports
 
         Dim LastScoutReportLoot As New Loot
         Dim LastScoutReportLootEstimated As New Loot
-        Dim EstimatesDone As Boolean
         ' Nothing gives DateTime.MinValue here, so the first matching report is always later than
         ' both dates.
         Dim LastScoutReportDate As DateTime = Nothing
@@ -159,7 +158,7 @@ Public Class frmCityReports
         Dim LastScoutReportNumber As Long
         Dim NextScoutReportNumber As Long
         Dim NextScoutReportLoot As New Loot
-        Dim ThisAttackLoot As New Loot
+        Dim TotalLoot As New Loot
         Dim LastScoutReportText As String
         Dim CitySearch As New Point
         ' Integer.Parse throws if the parent row's coordinate cells are not whole numbers; this
@@ -206,11 +205,11 @@ Public Class frmCityReports
                         End If
 
                         ' Every attack on the city adds to the total, whatever its date.
-                        ThisAttackLoot.Gold += R.Loot.Gold
-                        ThisAttackLoot.Ore += R.Loot.Ore
-                        ThisAttackLoot.Wood += R.Loot.Wood
-                        ThisAttackLoot.Food += R.Loot.Food
-                        ThisAttackLoot.Stone += R.Loot.Stone
+                        TotalLoot.Gold += R.Loot.Gold
+                        TotalLoot.Ore += R.Loot.Ore
+                        TotalLoot.Wood += R.Loot.Wood
+                        TotalLoot.Food += R.Loot.Food
+                        TotalLoot.Stone += R.Loot.Stone
                     Case ReportType.Scout
                         lvi = New ListViewItem("Scout")
                         lvi.ForeColor = Color.Blue
@@ -266,21 +265,20 @@ Public Class frmCityReports
         lvi.Group = ListView1.Groups("General")
         ' "Current" fills the Date column so the amounts line up under the resource columns.
         lvi.SubItems.Add("Current")
-        lvi.SubItems.Add(ThisAttackLoot.Gold.ToString("#,##0"))
-        lvi.SubItems.Add(ThisAttackLoot.Ore.ToString("#,##0"))
-        lvi.SubItems.Add(ThisAttackLoot.Food.ToString("#,##0"))
-        lvi.SubItems.Add(ThisAttackLoot.Wood.ToString("#,##0"))
-        lvi.SubItems.Add(ThisAttackLoot.Stone.ToString("#,##0"))
+        lvi.SubItems.Add(TotalLoot.Gold.ToString("#,##0"))
+        lvi.SubItems.Add(TotalLoot.Ore.ToString("#,##0"))
+        lvi.SubItems.Add(TotalLoot.Food.ToString("#,##0"))
+        lvi.SubItems.Add(TotalLoot.Wood.ToString("#,##0"))
+        lvi.SubItems.Add(TotalLoot.Stone.ToString("#,##0"))
         ListView1.Items.Add(lvi)
 
         'Do Production Estimates
         Dim ProductionEstimate As New Loot
-        EstimatesDone = False
         ' Needs both a newest and a second newest scout report; with fewer, no Production row is
         ' added.
         If LastScoutReportNumber > 0 AndAlso NextScoutReportNumber > 0 Then
             'Try estimating growth rate now
-            Dim DayCount As Integer
+            Dim HourCount As Integer
             Dim AttackDuringPeriodLoot As Loot
             AttackDuringPeriodLoot.Food = 0
             AttackDuringPeriodLoot.Ore = 0
@@ -303,20 +301,20 @@ Public Class frmCityReports
 
             ' DateDiff is in hours and Last is the later date, so without Math.Abs the count would
             ' be negative; under one hour it stays 0 and the estimate stays zero.
-            DayCount = Math.Abs(DateAndTime.DateDiff(DateInterval.Hour, LastScoutReportDate, NextScoutReportDate))
-            If DayCount > 0 Then
+            HourCount = Math.Abs(DateAndTime.DateDiff(DateInterval.Hour, LastScoutReportDate, NextScoutReportDate))
+            If HourCount > 0 Then
                 ' Example: older scout 50,000 gold, newer 80,000, 10,000 looted in between, 20
                 ' hours apart: (80,000 - 50,000 + 10,000) / 20 = 2,000 gold per hour.
                 ProductionEstimate.Gold = (LastScoutReportLoot.Gold - NextScoutReportLoot.Gold) + AttackDuringPeriodLoot.Gold
-                ProductionEstimate.Gold = ProductionEstimate.Gold / DayCount
+                ProductionEstimate.Gold = ProductionEstimate.Gold / HourCount
                 ProductionEstimate.Wood = (LastScoutReportLoot.Wood - NextScoutReportLoot.Wood) + AttackDuringPeriodLoot.Wood
-                ProductionEstimate.Wood = ProductionEstimate.Wood / DayCount
+                ProductionEstimate.Wood = ProductionEstimate.Wood / HourCount
                 ProductionEstimate.Ore = (LastScoutReportLoot.Ore - NextScoutReportLoot.Ore) + AttackDuringPeriodLoot.Ore
-                ProductionEstimate.Ore = ProductionEstimate.Ore / DayCount
+                ProductionEstimate.Ore = ProductionEstimate.Ore / HourCount
                 ProductionEstimate.Food = (LastScoutReportLoot.Food - NextScoutReportLoot.Food) + AttackDuringPeriodLoot.Food
-                ProductionEstimate.Food = ProductionEstimate.Food / DayCount
+                ProductionEstimate.Food = ProductionEstimate.Food / HourCount
                 ProductionEstimate.Stone = (LastScoutReportLoot.Stone - NextScoutReportLoot.Stone) + AttackDuringPeriodLoot.Stone
-                ProductionEstimate.Stone = ProductionEstimate.Stone / DayCount
+                ProductionEstimate.Stone = ProductionEstimate.Stone / HourCount
             End If
 
             ' A drop larger than the loot explains gives a negative rate; it is shown as zero.
@@ -337,7 +335,6 @@ Public Class frmCityReports
                 lvi.SubItems.Add(ProductionEstimate.Stone.ToString("#,##0"))
                 ListView1.Items.Add(lvi)
             End If
-            EstimatesDone = True
         End If
 
         'Process Scout Report Text
