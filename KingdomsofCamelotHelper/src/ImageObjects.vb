@@ -80,9 +80,9 @@ Public Class ImageObjects
         ''' </summary>
         Private Function _TestImage(ByRef Image1 As Bitmap) As Boolean
 
-            For x As Int32 = 0 To Image1.Height - 1
-                For y As Int32 = 0 To Image1.Width - 1
-                    If Not TestColors(Image1.GetPixel(y, x), _Image.GetPixel(y, x)) Then
+            For Row As Int32 = 0 To Image1.Height - 1
+                For Column As Int32 = 0 To Image1.Width - 1
+                    If Not TestColors(Image1.GetPixel(Column, Row), _Image.GetPixel(Column, Row)) Then
                         Return False
                     End If
                 Next
@@ -99,21 +99,12 @@ Public Class ImageObjects
         Public Function FindImage(ByVal TestImage As Bitmap) As HitData
             Dim Found As HitData
             Found.Success = False
-            Dim ShortCircuit As Boolean = True
 
             Dim OffsetX As Int16 = 0
             Dim OffsetY As Int16 = 0
-            Dim MaxOffsetX As Int16 = _Width
-            Dim MaxOffsetY As Int16 = _Height
             Dim cTestImage As Bitmap
-            Dim ImageMatch As Int16 = 0
-            Dim ColorMatch As Boolean = False
 
             Do
-                ShortCircuit = False
-                ImageMatch = 0
-                ColorMatch = True
-
                 ' Each window is copied out as its own bitmap, so _TestImage can read it starting
                 ' from (0,0).
                 cTestImage = TestImage.Clone(New Rectangle(OffsetX, OffsetY, _Image.Width, _Image.Height), Imaging.PixelFormat.DontCare)
