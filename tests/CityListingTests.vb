@@ -111,6 +111,8 @@ Public Class CityListingTests
             Dim Where As Point = Row.Bounds.Location + New Size(2, 2)
             GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.ListView1, {New MouseEventArgs(MouseButtons.None, 0, Where.X, Where.Y, 0)})
             Assert.EndsWith(New String("x"c, 250) & "...", Row.ToolTipText)
+            ' The cursor leaves the list, so the hover timer shows no pop-up after the form is gone.
+            GetType(Control).GetMethod("OnMouseLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.ListView1, {EventArgs.Empty})
         End Using
     End Sub
 
